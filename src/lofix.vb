@@ -13,14 +13,14 @@ Public Class lofix
     Private Sub Form1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown, Panel_Footer.MouseDown, Label_Title.MouseDown
         If e.Button = MouseButtons.Left Then
             isMouseDown = True
-            startPoint = New Point(e.X, e.Y)
+            startPoint = PointToClient(sender.PointToScreen(New Point(e.X, e.Y)))
         End If
     End Sub
 
     Private Sub Form1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove, Panel_Footer.MouseMove, Label_Title.MouseMove
         If isMouseDown Then
-            ' Screen cursor position minus the grab offset: cursor at (400, 300) grabbed at (50,
-            ' 10) moves the form to (350, 290).
+            ' Screen cursor position minus the grab offset within the form: cursor at (400, 300)
+            ' grabbed at (50, 10) of the form moves the form to (350, 290).
             Dim newLocation As Point = New Point(Cursor.Position.X - startPoint.X, Cursor.Position.Y - startPoint.Y)
             Me.Location = newLocation
         End If

@@ -124,13 +124,15 @@ Public Class LofixTests
                 Raise(grip, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 50, 10, 0))
                 Cursor.Position = New Point(400, 300)
                 Raise(grip, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, 50, 10, 0))
-                Assert.Equal(New Point(350, 290), form.Location)
+                ' The grab point stays under the cursor.
+                Assert.Equal(Cursor.Position, grip.PointToScreen(New Point(50, 10)))
+                Dim moved = form.Location
                 Raise(grip, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 50, 10, 0))
                 Cursor.Position = New Point(420, 320)
                 Raise(grip, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, 70, 30, 0))
                 Raise(grip, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, 70, 30, 0))
                 Raise(grip, "OnMouseMove", New MouseEventArgs(MouseButtons.Right, 0, 70, 30, 0))
-                Assert.Equal(New Point(350, 290), form.Location)
+                Assert.Equal(moved, form.Location)
             Next
         End Using
     End Sub
