@@ -60,7 +60,11 @@ Public Class lofix
             Dim startInfo As New ProcessStartInfo()
             startInfo.FileName = Process.GetCurrentProcess.MainModule.FileName
             startInfo.Verb = "runas" ' "runas" directs the operating system to request elevated privileges
-            Process.Start(startInfo)
+            Try
+                Process.Start(startInfo)
+            Catch ex As System.ComponentModel.Win32Exception
+                ' The prompt was declined or the start failed: this copy exits all the same.
+            End Try
             ' Exit right away so the unelevated copy never kills or starts anything; the elevated
             ' copy runs Load and this method again from the start.
             Environment.Exit(0)

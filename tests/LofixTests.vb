@@ -89,11 +89,20 @@ Public Class LofixTests
         For Each file In Directory.GetFiles(AppDomain.CurrentDomain.BaseDirectory)
             System.IO.File.Copy(file, Path.Combine(dir, Path.GetFileName(file)))
         Next
-        Dim info As New ProcessStartInfo("runuser", "-u nobody -- xvfb-run -a mono LOFIX.exe") With {.WorkingDirectory = dir, .UseShellExecute = False, .RedirectStandardOutput = True}
-        Using program = Process.Start(info)
-            Assert.True(program.WaitForExit(60000))
-            Assert.Equal(0, program.ExitCode)
-        End Using
+        ' The second run stands for a declined prompt: its copy of mono loses its run bit once it
+        ' runs, so the restart is refused.
+        System.IO.File.Copy("/usr/bin/mono", Path.Combine(dir, "refused"))
+        For Each launcher In {"mono", "./refused"}
+            Process.Start("chmod", "a+x refused").WaitForExit()
+            Dim info As New ProcessStartInfo("runuser", "-u nobody -- xvfb-run -a " & launcher & " LOFIX.exe") With {.WorkingDirectory = dir, .UseShellExecute = False, .RedirectStandardOutput = True}
+            Using program = Process.Start(info)
+                SpinWait.SpinUntil(Function() launcher = "mono" OrElse Process.GetProcessesByName("refused").Any(), 60000)
+                Process.Start("chmod", "a-x refused").WaitForExit()
+                Assert.True(program.WaitForExit(60000))
+                Assert.Equal(0, program.ExitCode)
+                Assert.DoesNotContain("Exception", program.StandardOutput.ReadToEnd())
+            End Using
+        Next
         Thread.Sleep(1000)
         Assert.Equal(old, Running())
     End Sub
