@@ -93,11 +93,12 @@ Public Class LofixTests
         ' runs, so the restart is refused.
         System.IO.File.Copy("/usr/bin/mono", Path.Combine(dir, "refused"))
         For Each launcher In {"mono", "./refused"}
-            Process.Start("chmod", "a+x refused").WaitForExit()
             Dim info As New ProcessStartInfo("runuser", "-u nobody -- xvfb-run -a " & launcher & " LOFIX.exe") With {.WorkingDirectory = dir, .UseShellExecute = False, .RedirectStandardOutput = True}
             Using program = Process.Start(info)
-                SpinWait.SpinUntil(Function() launcher = "mono" OrElse Process.GetProcessesByName("refused").Any(), 60000)
-                Process.Start("chmod", "a-x refused").WaitForExit()
+                If launcher = "./refused" Then
+                    SpinWait.SpinUntil(Function() Process.GetProcessesByName("refused").Any(), 60000)
+                    Process.Start("chmod", "a-x refused").WaitForExit()
+                End If
                 Assert.True(program.WaitForExit(60000))
                 Assert.Equal(0, program.ExitCode)
                 Assert.DoesNotContain("Exception", program.StandardOutput.ReadToEnd())
