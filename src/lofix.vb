@@ -86,18 +86,18 @@ Public Class lofix
 
             End If
         Next
-        Dim folderPath1 As String = "C:\Program Files\Logitech\LogiOptions\LogiOptions.exe"
-        If System.IO.File.Exists(folderPath1) Then
-            Process.Start(folderPath1)
+        Dim executablePath9 As String = "C:\Program Files\Logitech\LogiOptions\LogiOptions.exe"
+        If System.IO.File.Exists(executablePath9) Then
+            Process.Start(executablePath9)
             RichTextBox_Console.Text &= vbCrLf & "The LogiOptions 9.x.x file has been fixed successfully."
             countdown = 20
         Else
             RichTextBox_Console.Text &= vbCrLf & "The LogiOptions 9.x.x file was not found in the specified path."
             RichTextBox_Console.Text &= vbCrLf & "C:\Program Files\Logitech\LogiOptions\"
         End If
-        Dim folderPath As String = "C:\ProgramData\Logishrd\LogiOptions\Software\Current\LogiOptionsUI.exe"
-        If System.IO.File.Exists(folderPath) Then
-            Process.Start(folderPath)
+        Dim executablePath8 As String = "C:\ProgramData\Logishrd\LogiOptions\Software\Current\LogiOptionsUI.exe"
+        If System.IO.File.Exists(executablePath8) Then
+            Process.Start(executablePath8)
             RichTextBox_Console.Text &= vbCrLf & "The LogiOptions 8.x.x file has been fixed successfully."
             ' When both files exist this runs last, so 10 wins over 20; if neither exists the
             ' countdown stays at 100.
