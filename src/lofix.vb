@@ -21,8 +21,7 @@ Public Class lofix
         If isMouseDown Then
             ' Screen cursor position minus the grab offset within the form: cursor at (400, 300)
             ' grabbed at (50, 10) of the form moves the form to (350, 290).
-            Dim newLocation As Point = New Point(Cursor.Position.X - startPoint.X, Cursor.Position.Y - startPoint.Y)
-            Me.Location = newLocation
+            Me.Location = New Point(Cursor.Position.X - startPoint.X, Cursor.Position.Y - startPoint.Y)
         End If
     End Sub
 
@@ -53,8 +52,7 @@ Public Class lofix
         End If
     End Sub
     Private Sub RunScript()
-        Dim identity As WindowsIdentity = WindowsIdentity.GetCurrent()
-        Dim principal As New WindowsPrincipal(identity)
+        Dim principal As New WindowsPrincipal(WindowsIdentity.GetCurrent())
 
         If Not principal.IsInRole(WindowsBuiltInRole.Administrator) Then
             Dim startInfo As New ProcessStartInfo()
